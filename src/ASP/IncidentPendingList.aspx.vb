@@ -11,6 +11,7 @@ Namespace ASP
     ''' </summary>
     Public Class ns_incidentpendinglist_aspx
         Inherits Global.NS_PendingList
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
         Private Shared __stringResource As Object
