@@ -5,7 +5,6 @@ set -euo pipefail
 cd "$(dirname "$0")/.."
 ROOT=$PWD
 RUN=$ROOT/.run
-export MONO_IOMAP=all
 
 install_packages() {
     local need=()
