@@ -68,9 +68,7 @@ Namespace Cylaza.Sysatro.CAS.Core
         Public Function MapHOD(ByVal Incidents As List(Of IncidentReportDto)) As Boolean
             Using connection As NpgsqlConnection = OpenConnection(), transaction As NpgsqlTransaction = connection.BeginTransaction()
                 For Each Incident As IncidentReportDto In Incidents
-                    Using command As New NpgsqlCommand("UPDATE incident_report SET irc_concernedhod = @hod WHERE irc_slno = @slno", connection, transaction)
-                        command.Parameters.AddWithValue("hod", Incident.IRC_CONCERNEDHOD)
-                        command.Parameters.AddWithValue("slno", CInt(Incident.IRC_SLNO))
+                    Using command As NpgsqlCommand = NewCommand(connection, "UPDATE incident_report SET irc_concernedhod = @p1 WHERE irc_slno = @p0", {CInt(Incident.IRC_SLNO), Incident.IRC_CONCERNEDHOD})
                         command.ExecuteNonQuery()
                     End Using
                 Next
