@@ -12,7 +12,7 @@ Public Class Site
 
     Public Shared Function SignedIn(ByVal userCode As String) As HttpClient
         Dim client As HttpClient = NewClient()
-        client.GetStringAsync("/Login.aspx?UserCode=" & userCode).Result.ToString()
+        client.GetStringAsync("/Login.aspx?UserCode=" & userCode).Wait()
         Return client
     End Function
 
