@@ -235,11 +235,12 @@ Partial Public Class NS_PendingList
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
     End Sub
-    <WebMethod()>
+    <WebMethod(EnableSession:=True)>
     Public Shared Function CancelIncident(ByVal paramData As Dictionary(Of String, String)) As String
         Dim IncidentReportBS As New IncidentReportBLL
         Dim Incident As New DataTable
         Try
+            If Convert.ToString(HttpContext.Current.Session("UserCode")) = "" Then Return "F"
             If IncidentReportBS.cancelIncident(paramData("IrcSlno"), paramData("Reason")) Then
                 Return "T"
             Else
@@ -252,11 +253,12 @@ Partial Public Class NS_PendingList
         End Try
 
     End Function
-    <WebMethod()>
+    <WebMethod(EnableSession:=True)>
     Public Shared Function HoldIncident(ByVal paramData As Dictionary(Of String, String)) As String
         Dim IncidentReportBS As New IncidentReportBLL
         Dim Incident As New DataTable
         Try
+            If Convert.ToString(HttpContext.Current.Session("UserCode")) = "" Then Return "F"
             If IncidentReportBS.HoldIncident(paramData("IrcSlno"), paramData("Status")) Then
                 Return "T"
             Else

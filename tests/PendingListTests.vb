@@ -91,24 +91,28 @@ Public Class PendingListTests
     Public Sub CancelIncidentTakesItOffTheList()
         Dim client As HttpClient = Site.SignedIn("E100")
         Assert.Contains("INC-0007", Site.IncidentNumbers(Site.GetList(client, "?PageStatus=C")))
-        Assert.Equal("{""d"":""T""}", Site.CallMethod("CancelIncident", "{""paramData"":{""IrcSlno"":""7"",""Reason"":""Entered twice""}}"))
+        Assert.Equal("{""d"":""T""}", Site.CallMethod(client, "CancelIncident", "{""paramData"":{""IrcSlno"":""7"",""Reason"":""Entered twice""}}"))
         Assert.DoesNotContain("INC-0007", Site.IncidentNumbers(Site.GetList(client, "?PageStatus=C")))
     End Sub
 
     <Fact>
-    Public Sub CancelIncidentFailsWithoutReasonOrForUnknownIncident()
-        Assert.Equal("{""d"":""F""}", Site.CallMethod("CancelIncident", "{""paramData"":{""IrcSlno"":""1""}}"))
-        Assert.Equal("{""d"":""F""}", Site.CallMethod("CancelIncident", "{""paramData"":{""IrcSlno"":""9999"",""Reason"":""No such incident""}}"))
-        Assert.Contains("INC-0001", Site.IncidentNumbers(Site.GetList(Site.SignedIn("E100"), "?PageStatus=E")))
+    Public Sub CancelIncidentFailsWithoutReasonOrForUnknownIncidentOrWhenNotSignedIn()
+        Dim client As HttpClient = Site.SignedIn("E100")
+        Assert.Equal("{""d"":""F""}", Site.CallMethod(client, "CancelIncident", "{""paramData"":{""IrcSlno"":""1""}}"))
+        Assert.Equal("{""d"":""F""}", Site.CallMethod(client, "CancelIncident", "{""paramData"":{""IrcSlno"":""9999"",""Reason"":""No such incident""}}"))
+        Assert.Equal("{""d"":""F""}", Site.CallMethod(Site.NewClient(), "CancelIncident", "{""paramData"":{""IrcSlno"":""1"",""Reason"":""Not signed in""}}"))
+        Assert.Contains("INC-0001", Site.IncidentNumbers(Site.GetList(client, "?PageStatus=E")))
     End Sub
 
     <Fact>
     Public Sub HoldAndReleaseSwitchTheButton()
         Dim client As HttpClient = Site.SignedIn("E100")
         Dim holdButton = Function() Site.Attribute(Regex.Match(Site.Row(Site.GetList(client, "?PageStatus=E"), "INC-0001"), "<input [^>]*btnHold[^>]*>").Value, "value")
-        Assert.Equal("{""d"":""T""}", Site.CallMethod("HoldIncident", "{""paramData"":{""IrcSlno"":""1"",""Status"":""H""}}"))
+        Assert.Equal("{""d"":""T""}", Site.CallMethod(client, "HoldIncident", "{""paramData"":{""IrcSlno"":""1"",""Status"":""H""}}"))
         Assert.Equal("UnHold", holdButton())
-        Assert.Equal("{""d"":""T""}", Site.CallMethod("HoldIncident", "{""paramData"":{""IrcSlno"":""1"",""Status"":""N""}}"))
+        Assert.Equal("{""d"":""T""}", Site.CallMethod(client, "HoldIncident", "{""paramData"":{""IrcSlno"":""1"",""Status"":""N""}}"))
+        Assert.Equal("Hold", holdButton())
+        Assert.Equal("{""d"":""F""}", Site.CallMethod(Site.NewClient(), "HoldIncident", "{""paramData"":{""IrcSlno"":""1"",""Status"":""H""}}"))
         Assert.Equal("Hold", holdButton())
     End Sub
 

@@ -35,9 +35,9 @@ Public Class Site
         Return response.EnsureSuccessStatusCode().Content.ReadAsStringAsync().Result
     End Function
 
-    Public Shared Function CallMethod(ByVal method As String, ByVal json As String) As String
+    Public Shared Function CallMethod(ByVal client As HttpClient, ByVal method As String, ByVal json As String) As String
         Dim content As New StringContent(json, Text.Encoding.UTF8, "application/json")
-        Return NewClient().PostAsync(Page & "/" & method, content).Result.Content.ReadAsStringAsync().Result
+        Return client.PostAsync(Page & "/" & method, content).Result.Content.ReadAsStringAsync().Result
     End Function
 
     ''' <summary>The list's rows, each as its HTML.</summary>
