@@ -200,7 +200,6 @@ Partial Public Class NS_PendingList
         End If
     End Sub
     Private Sub SaveHODMapping()
-        Dim genfun As New GenFunction
         Dim IncidentReportBS As New IncidentReportBLL
         Dim Incident As New IncidentReportDto
         Dim Incidentlist As New List(Of IncidentReportDto)
@@ -238,7 +237,6 @@ Partial Public Class NS_PendingList
     <WebMethod(EnableSession:=True)>
     Public Shared Function CancelIncident(ByVal paramData As Dictionary(Of String, String)) As String
         Dim IncidentReportBS As New IncidentReportBLL
-        Dim Incident As New DataTable
         Try
             If Convert.ToString(HttpContext.Current.Session("UserCode")) = "" Then Return "F"
             If IncidentReportBS.cancelIncident(paramData("IrcSlno"), paramData("Reason")) Then
@@ -256,7 +254,6 @@ Partial Public Class NS_PendingList
     <WebMethod(EnableSession:=True)>
     Public Shared Function HoldIncident(ByVal paramData As Dictionary(Of String, String)) As String
         Dim IncidentReportBS As New IncidentReportBLL
-        Dim Incident As New DataTable
         Try
             If Convert.ToString(HttpContext.Current.Session("UserCode")) = "" Then Return "F"
             If IncidentReportBS.HoldIncident(paramData("IrcSlno"), paramData("Status")) Then
